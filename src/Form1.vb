@@ -281,7 +281,7 @@ Public Class Form1
         Try
             ' Deletes the name from the last thumbnail selection, which may not be the current
             ' one. The file goes to the Recycle Bin, and errors are ignored.
-            My.Computer.FileSystem.DeleteFile(My.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData & "\" & WorkDirectory & "\" & LastSelectedItemNameInListViewImagePreview, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.SendToRecycleBin)
+            FileIO.FileSystem.DeleteFile(My.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData & "\" & WorkDirectory & "\" & LastSelectedItemNameInListViewImagePreview, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.SendToRecycleBin)
         Catch ex As Exception
         End Try
         ListViewImagePreviewRefresh()
@@ -298,7 +298,7 @@ Public Class Form1
         Try
             For Each lvItem As String In My.Computer.FileSystem.GetFiles(My.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData & "\" & WorkDirectory, FileIO.SearchOption.SearchTopLevelOnly, "*")
                 ' An exception on one file ends the loop, so the remaining files stay.
-                My.Computer.FileSystem.DeleteFile(lvItem, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.SendToRecycleBin)
+                FileIO.FileSystem.DeleteFile(lvItem, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.SendToRecycleBin)
             Next
         Catch ex As Exception
         End Try
