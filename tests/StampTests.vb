@@ -64,15 +64,12 @@ Public Class StampTests
     <Fact>
     Public Sub FontSizeAndColourChangeTheDrawing()
         Dim Form As Form1 = PreviewOf("exif_mm.jpg")
-        Dim Before As Image = Form.PictureBoxMainPreview.Image
-        Form.ComboBoxFontSize.SelectedItem = "20"
-        Assert.True(SamePixels(Stamped(Form, "exif_mm.jpg", "2024-05-06 07:08:09 My sign"), Form.PictureBoxMainPreview.Image))
-        Assert.False(SamePixels(Before, Form.PictureBoxMainPreview.Image))
-
-        Before = Form.PictureBoxMainPreview.Image
-        Form.ComboBoxFontColor.SelectedItem = "Red"
-        Assert.True(SamePixels(Stamped(Form, "exif_mm.jpg", "2024-05-06 07:08:09 My sign"), Form.PictureBoxMainPreview.Image))
-        Assert.False(SamePixels(Before, Form.PictureBoxMainPreview.Image))
+        For Each Change As Action In {Sub() Form.ComboBoxFontSize.SelectedItem = "20", Sub() Form.ComboBoxFontColor.SelectedItem = "Red"}
+            Dim Before As Image = Form.PictureBoxMainPreview.Image
+            Change()
+            Assert.True(SamePixels(Stamped(Form, "exif_mm.jpg", "2024-05-06 07:08:09 My sign"), Form.PictureBoxMainPreview.Image))
+            Assert.False(SamePixels(Before, Form.PictureBoxMainPreview.Image))
+        Next
     End Sub
 
     <Fact>
