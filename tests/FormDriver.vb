@@ -49,14 +49,13 @@ Module FormDriver
     ''' <summary>
     ''' Handles the form's messages until Done is true, for ten seconds at most.
     ''' </summary>
-    Public Sub Pump(Optional ByVal Done As Func(Of Boolean) = Nothing)
+    Public Sub Pump(ByVal Done As Func(Of Boolean))
         Dim Limit As Date = Now.AddSeconds(10)
-        Do
+        Do Until Done() Or Now > Limit
             Application.DoEvents()
-            If Done IsNot Nothing AndAlso Done() Then Exit Sub
             Thread.Sleep(20)
-        Loop While Now < Limit And Done IsNot Nothing
-        If Done IsNot Nothing Then Assert.True(Done(), "timed out")
+        Loop
+        Assert.True(Done(), "timed out")
     End Sub
 
     Public Sub CloseAllForms()
