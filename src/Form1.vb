@@ -383,10 +383,16 @@ Public Class Form1
     End Sub
 
     ''' <summary>
-    ''' One instance is shared by the preview handlers and the background worker. DoWork overwrites
-    ''' its InstImage and CurrentFileName for every file.
+    ''' The preview handlers' instance. The background worker stamps through its own, BulkTimeToPhoto.
     ''' </summary>
     Dim InstTimeToPhoto As New TimeToPhoto
+
+    ''' <summary>
+    ''' Set by ButtonStart_Click before the worker starts: the worker's own TimeToPhoto, and the text,
+    ''' font and colour as they were then. Changes made while it runs reach only the preview.
+    ''' </summary>
+    Dim BulkTimeToPhoto As TimeToPhoto
+    Dim BulkTextToPhoto As String, BulkFont As Font, BulkFontColor As Color
 
     ''' <summary>
     ''' Each placeholder menu item appends the Stamp text of its matching entry in ListOfStampTypes.
@@ -531,6 +537,10 @@ Public Class Form1
         If BackgroundWorkerBulkProcessPictures.IsBusy Then
                 MessageBox.Show("Pictures processing.", "Information", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Else
+                BulkTimeToPhoto = New TimeToPhoto With {.CurrentDateFormat = InstTimeToPhoto.CurrentDateFormat, .TextOfStampPosition = InstTimeToPhoto.TextOfStampPosition}
+                BulkTextToPhoto = TextBoxTextToPhoto.Text
+                BulkFont = InstFont
+                BulkFontColor = InstFontColor
                 BackgroundWorkerBulkProcessPictures.RunWorkerAsync()
             End If
     End Sub
@@ -548,15 +558,15 @@ Public Class Form1
             Dim fs As New System.IO.FileStream(sItem, System.IO.FileMode.Open)
             ' The stream is closed before Save writes back to the same path.
             Using (fs)
-                InstTimeToPhoto.InstImage = System.Drawing.Image.FromStream(fs)
+                BulkTimeToPhoto.InstImage = System.Drawing.Image.FromStream(fs)
             End Using
             ' Called for every picture before the user's text stamp is drawn.
-            SetDemoStamp.ApplyDemoStamp(InstTimeToPhoto.InstImage)
-            InstTimeToPhoto.CurrentFileName = sItem
-            InstTimeToPhoto.InstImage = InstTimeToPhoto.SetStampToPicture(TextBoxTextToPhoto.Text, InstFont, InstFontColor, InstFontColor)
+            SetDemoStamp.ApplyDemoStamp(BulkTimeToPhoto.InstImage)
+            BulkTimeToPhoto.CurrentFileName = sItem
+            BulkTimeToPhoto.InstImage = BulkTimeToPhoto.SetStampToPicture(BulkTextToPhoto, BulkFont, BulkFontColor, BulkFontColor)
             ' Overwrites the work file in place. An exception ends the run, and RunWorkerCompleted
             ' still fires.
-            InstTimeToPhoto.InstImage.Save(sItem)
+            BulkTimeToPhoto.InstImage.Save(sItem)
         Next sItem
     End Sub
 

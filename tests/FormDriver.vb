@@ -148,11 +148,13 @@ Module FormDriver
     End Sub
 
     ''' <summary>
-    ''' Clicks Start and waits until the thumbnails are rebuilt from the stamped work files.
+    ''' Clicks Start, runs WhileRunning at once, and waits until the thumbnails are rebuilt from the
+    ''' stamped work files.
     ''' </summary>
-    Public Sub RunStart(ByVal Form As Form1)
+    Public Sub RunStart(ByVal Form As Form1, Optional ByVal WhileRunning As Action = Nothing)
         Dim Count As Integer = Form.ListViewImagePreview.Items.Count
         Form.ButtonStart.PerformClick()
+        If WhileRunning IsNot Nothing Then WhileRunning()
         Pump(Function() Not Form.BackgroundWorkerBulkProcessPictures.IsBusy And Form.ListViewImagePreview.Items.Count = Count)
     End Sub
 

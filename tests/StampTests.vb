@@ -84,7 +84,8 @@ Public Class StampTests
     <Fact>
     Public Sub StartStampsEveryWorkFileAndRebuildsTheThumbnails()
         Dim Form As Form1 = StartForm1(Nothing, {"exif_mm.jpg", MakePicture("plain.png", Imaging.ImageFormat.Png), MakePicture("plain.gif", Imaging.ImageFormat.Gif)})
-        RunStart(Form)
+        ' The text as it was at Start is stamped, though the box is emptied while the run goes on.
+        RunStart(Form, Sub() Form.TextBoxTextToPhoto.Text = "")
 
         Assert.Equal(0, Form.ToolStripProgressBar1.Value)
         Assert.Equal(3, Form.ListViewImagePreview.LargeImageList.Images.Count)
