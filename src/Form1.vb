@@ -579,9 +579,13 @@ Public Class Form1
     End Sub
 
     Private Sub BackgroundWorkerBulkProcessPictures_RunWorkerCompleted(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorkerBulkProcessPictures.RunWorkerCompleted
-        ' Resets the bar and rebuilds the thumbnails from the stamped files.
+        ' Resets the bar and rebuilds the thumbnails from the stamped files, then tells of an error
+        ' that ended the run.
         ToolStripProgressBar1.Value = 0
         ListViewImagePreviewRefresh()
+        If e.Error IsNot Nothing Then
+            MessageBox.Show("Error. Program can't stamp all photos in work directory. " & e.Error.Message, "Processing error.", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End If
     End Sub
 
     Private Sub ButtonStampTypes_MouseClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ButtonStampTypes.MouseClick

@@ -92,6 +92,10 @@ Public Class StampTests
         For Each FileName As String In Directory.GetFiles(WorkFolder())
             Assert.True(HasPixel(FileName, Function(Pixel) Pixel.R < 80 And Pixel.G < 80 And Pixel.B < 80), FileName)
         Next
+
+        ' A file that is no picture ends the run with a message.
+        File.WriteAllText(Path.Combine(WorkFolder(), "notes.jpg"), "no picture")
+        Assert.Equal(1, CloseMessageBoxes(Sub() RunStart(Form)))
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
