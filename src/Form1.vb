@@ -190,13 +190,11 @@ Public Class Form1
         Dim i As Integer = 0
         For Each sItem As String In My.Computer.FileSystem.GetFiles(My.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData & "\" & WorkDirectory, FileIO.SearchOption.SearchTopLevelOnly, "*")
             Try
-                Dim fs As New System.IO.FileStream(sItem, System.IO.FileMode.Open)
+                ' An image keeps its stream for its lifetime. This stream holds the file's bytes in
+                ' memory, so no handle stays open on the work file.
+                Dim fs As New System.IO.MemoryStream(My.Computer.FileSystem.ReadAllBytes(sItem))
                 Dim img As Image
-                ' The Using block closes the stream once the image is decoded, so no handle stays
-                ' open on the work file.
-                Using (fs)
-                    img = System.Drawing.Image.FromStream(fs)
-                End Using
+                img = System.Drawing.Image.FromStream(fs)
                 ' Thumbnails are 100 by 100. The same size is set on every pass.
                 FileImage.ImageSize = New Size(100, 100)
                 FileImage.Images.Add(img)
@@ -363,12 +361,10 @@ Public Class Form1
         If ListViewImagePreview.SelectedItems.Count > 0 Then
             Try
                 LastSelectedItemNameInListViewImagePreview = ListViewImagePreview.SelectedItems(0).Text
-                ' The stream is closed after decoding, as in ListViewImagePreviewRefresh.
-                Dim fs As New System.IO.FileStream(My.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData & "\" & WorkDirectory & "\" & LastSelectedItemNameInListViewImagePreview, System.IO.FileMode.Open)
+                ' The image keeps a stream of the file's bytes in memory, as in ListViewImagePreviewRefresh.
+                Dim fs As New System.IO.MemoryStream(My.Computer.FileSystem.ReadAllBytes(My.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData & "\" & WorkDirectory & "\" & LastSelectedItemNameInListViewImagePreview))
                 Dim img As Image
-                Using (fs)
-                    img = System.Drawing.Image.FromStream(fs)
-                End Using
+                img = System.Drawing.Image.FromStream(fs)
                 PictureBoxMainPreview.Image = img
             Catch ex As Exception
             End Try
@@ -555,11 +551,10 @@ Public Class Form1
             ' For example, 1 of 3 gives 33.33, which becomes 33 when passed as an Integer
             ' percentage.
             BackgroundWorkerBulkProcessPictures.ReportProgress((ProccesedPictures / NumberOfPictures) * 100)
-            Dim fs As New System.IO.FileStream(sItem, System.IO.FileMode.Open)
-            ' The stream is closed before Save writes back to the same path.
-            Using (fs)
-                BulkTimeToPhoto.InstImage = System.Drawing.Image.FromStream(fs)
-            End Using
+            ' The image keeps a stream of the file's bytes in memory, so the file is free when Save
+            ' writes back to the same path.
+            Dim fs As New System.IO.MemoryStream(My.Computer.FileSystem.ReadAllBytes(sItem))
+            BulkTimeToPhoto.InstImage = System.Drawing.Image.FromStream(fs)
             ' Called for every picture before the user's text stamp is drawn.
             SetDemoStamp.ApplyDemoStamp(BulkTimeToPhoto.InstImage)
             BulkTimeToPhoto.CurrentFileName = sItem
