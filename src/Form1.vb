@@ -4,9 +4,8 @@ Public Class Form1
     Dim InstFontColor As Color = Color.Black
 
     Public Function IsPhotoFileExtension(ByVal FileName As String) As Boolean
-        Dim fext As String = Path.GetExtension(FileName)
-        ' Only all-lowercase or all-uppercase extensions match, because the comparison is exact. A
-        ' mixed-case name such as ".Jpg" is not in the list.
+        ' Lowered first, so that a mixed-case name such as ".Jpg" matches too.
+        Dim fext As String = Path.GetExtension(FileName).ToLowerInvariant()
         If fext = ".png" Or fext = ".jpg" Or fext = ".jpeg" Or fext = ".bmp" Or fext = ".gif" Or
                     fext = ".PNG" Or fext = ".JPG" Or fext = ".JPEG" Or fext = ".BMP" Or fext = ".GIF" Then
             Return True

@@ -16,7 +16,7 @@ Public Class FileJobTests
         Dim Form As Form1 = StartInPictures()
         Dim Rows As String() = Names(Form.ListView1)
         Assert.Equal({"   Go Up One Level", "Sub"}, Rows.Take(2))
-        Assert.Equal({"UPPER.JPG", "exif_mm.jpg"}, Rows.Skip(2).OrderBy(Function(Name) Name, StringComparer.Ordinal))
+        Assert.Equal({"UPPER.JPG", "exif_mm.jpg", "mixed.Jpg"}, Rows.Skip(2).OrderBy(Function(Name) Name, StringComparer.Ordinal))
         Assert.Equal("0", Form.ListView1.Items(2).SubItems(1).Text)
 
         Form.ListView1.Items(1).Selected = True
@@ -39,7 +39,7 @@ Public Class FileJobTests
 
         File.Delete(Path.Combine(WorkFolder(), "exif_mm.jpg"))
         Form.ButtonAddAllPhotos.PerformClick()
-        Assert.Equal({"UPPER.JPG", "exif_mm.jpg"}, Directory.GetFiles(WorkFolder()).Select(Function(Name) Path.GetFileName(Name)).OrderBy(Function(Name) Name, StringComparer.Ordinal))
+        Assert.Equal({"UPPER.JPG", "exif_mm.jpg", "mixed.Jpg"}, Directory.GetFiles(WorkFolder()).Select(Function(Name) Path.GetFileName(Name)).OrderBy(Function(Name) Name, StringComparer.Ordinal))
     End Sub
 
     <Fact>
