@@ -366,6 +366,8 @@ Public Class Form1
                 img = System.Drawing.Image.FromStream(fs)
                 PictureBoxMainPreview.Image = img
             Catch ex As Exception
+                ' A file that can't be read leaves the preview empty, not the previous picture.
+                PictureBoxMainPreview.Image = Nothing
             End Try
 
             ' SetStampToPicture works on CurrentFileName and InstImage, so both must be set before
