@@ -13,10 +13,9 @@ Public Class DeterminingThePositionForPictureBox
         Dim streachHeight As Integer = (Height - Image.Height)
 
         ' Just divide by two because it's always centered
-        streachWidth /= 2
-        ' In VB, / divides as floating point and assigning back to Integer rounds to nearest even,
-        ' so 5 / 2 gives 2.
-        streachHeight /= 2
+        streachWidth \= 2
+        ' Integer division truncates as the centred drawing does, so 3 \ 2 gives 1.
+        streachHeight \= 2
 
         ' The offset is negative when the image is larger than the box.
         coordinates.X = coordinates.X - streachWidth
