@@ -13,7 +13,7 @@ Public Class StartTests
         Assert.Equal(New TimeToPhoto().ListOfDateFormat.Count, Form.ComboBoxDateFormat.Items.Count)
         Assert.Contains(Pictures, Form.ComboBoxSelectLogicalDrive.Items.Cast(Of String))
         Assert.True(Directory.Exists(WorkFolder()))
-        Assert.Equal({"   Go Up One Level", "exif_mm.jpg"}, Form.ListView1.Items.Cast(Of ListViewItem).Select(Function(Item) Item.Text))
+        Assert.Equal({"   Go Up One Level", "exif_mm.jpg"}, Names(Form.ListView1))
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
