@@ -396,104 +396,104 @@ Public Class Form1
     ''' The append raises TextBoxTextToPhoto_TextChanged, which redraws the preview.
     ''' </summary>
     Private Sub ToolStripMenuItemAddPhotoDate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItemAddPhotoDate.Click
-        For Each sTooToStamp In InstTimeToPhoto.ListOfStampTypes
-            If sTooToStamp.StampTypesEnum = StampTypeEnum.AddPhotoDate Then
-                TextBoxTextToPhoto.Text &= sTooToStamp.Stamp
+        For Each sStampType In InstTimeToPhoto.ListOfStampTypes
+            If sStampType.StampTypesEnum = StampTypeEnum.AddPhotoDate Then
+                TextBoxTextToPhoto.Text &= sStampType.Stamp
             End If
         Next
     End Sub
 
     Private Sub ToolStripMenuItemAddMaker_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItemAddMaker.Click
-        For Each sTooToStamp In InstTimeToPhoto.ListOfStampTypes
-            If sTooToStamp.StampTypesEnum = StampTypeEnum.AddMaker Then
-                TextBoxTextToPhoto.Text &= sTooToStamp.Stamp
+        For Each sStampType In InstTimeToPhoto.ListOfStampTypes
+            If sStampType.StampTypesEnum = StampTypeEnum.AddMaker Then
+                TextBoxTextToPhoto.Text &= sStampType.Stamp
             End If
         Next
     End Sub
 
     Private Sub ToolStripMenuItemAddCameraModel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItemAddCameraModel.Click
-        For Each sTooToStamp In InstTimeToPhoto.ListOfStampTypes
-            If sTooToStamp.StampTypesEnum = StampTypeEnum.AddCameraModel Then
-                TextBoxTextToPhoto.Text &= sTooToStamp.Stamp
+        For Each sStampType In InstTimeToPhoto.ListOfStampTypes
+            If sStampType.StampTypesEnum = StampTypeEnum.AddCameraModel Then
+                TextBoxTextToPhoto.Text &= sStampType.Stamp
             End If
         Next
     End Sub
 
     Private Sub ToolStripMenuItemAddExposureTime_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItemAddExposureTime.Click
-        For Each sTooToStamp In InstTimeToPhoto.ListOfStampTypes
-            If sTooToStamp.StampTypesEnum = StampTypeEnum.AddExposureTime Then
-                TextBoxTextToPhoto.Text &= sTooToStamp.Stamp
+        For Each sStampType In InstTimeToPhoto.ListOfStampTypes
+            If sStampType.StampTypesEnum = StampTypeEnum.AddExposureTime Then
+                TextBoxTextToPhoto.Text &= sStampType.Stamp
             End If
         Next
     End Sub
 
     Private Sub ToolStripMenuItemAddFNumber_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItemAddFNumber.Click
-        For Each sTooToStamp In InstTimeToPhoto.ListOfStampTypes
-            If sTooToStamp.StampTypesEnum = StampTypeEnum.AddFNumber Then
-                TextBoxTextToPhoto.Text &= sTooToStamp.Stamp
+        For Each sStampType In InstTimeToPhoto.ListOfStampTypes
+            If sStampType.StampTypesEnum = StampTypeEnum.AddFNumber Then
+                TextBoxTextToPhoto.Text &= sStampType.Stamp
             End If
         Next
     End Sub
 
     Private Sub ToolStripMenuItemAddFocalLength_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItemAddFocalLength.Click
-        For Each sTooToStamp In InstTimeToPhoto.ListOfStampTypes
-            If sTooToStamp.StampTypesEnum = StampTypeEnum.AddFocalLength Then
-                TextBoxTextToPhoto.Text &= sTooToStamp.Stamp
+        For Each sStampType In InstTimeToPhoto.ListOfStampTypes
+            If sStampType.StampTypesEnum = StampTypeEnum.AddFocalLength Then
+                TextBoxTextToPhoto.Text &= sStampType.Stamp
             End If
         Next
     End Sub
     Private Sub ToolStripMenuItemAddISO_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItemAddISO.Click
-        For Each sTooToStamp In InstTimeToPhoto.ListOfStampTypes
-            If sTooToStamp.StampTypesEnum = StampTypeEnum.AddISO Then
-                TextBoxTextToPhoto.Text &= sTooToStamp.Stamp
+        For Each sStampType In InstTimeToPhoto.ListOfStampTypes
+            If sStampType.StampTypesEnum = StampTypeEnum.AddISO Then
+                TextBoxTextToPhoto.Text &= sStampType.Stamp
             End If
         Next
     End Sub
 
     Private Sub ToolStripMenuItemAddGPSPosition_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItemAddGPSPosition.Click
-        For Each sTooToStamp In InstTimeToPhoto.ListOfStampTypes
-            If sTooToStamp.StampTypesEnum = StampTypeEnum.AddGPSPosition Then
-                TextBoxTextToPhoto.Text &= sTooToStamp.Stamp
+        For Each sStampType In InstTimeToPhoto.ListOfStampTypes
+            If sStampType.StampTypesEnum = StampTypeEnum.AddGPSPosition Then
+                TextBoxTextToPhoto.Text &= sStampType.Stamp
             End If
         Next
     End Sub
 
     Private Sub ToolStripMenuItemAddGPSAltitude_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItemAddGPSAltitude.Click
-        For Each sTooToStamp In InstTimeToPhoto.ListOfStampTypes
-            If sTooToStamp.StampTypesEnum = StampTypeEnum.AddGPSAltitude Then
-                TextBoxTextToPhoto.Text &= sTooToStamp.Stamp
+        For Each sStampType In InstTimeToPhoto.ListOfStampTypes
+            If sStampType.StampTypesEnum = StampTypeEnum.AddGPSAltitude Then
+                TextBoxTextToPhoto.Text &= sStampType.Stamp
             End If
         Next
     End Sub
 
     Private Sub ToolStripMenuItemAddGPSImageDirection_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItemAddGPSImageDirection.Click
-        For Each sTooToStamp In InstTimeToPhoto.ListOfStampTypes
-            If sTooToStamp.StampTypesEnum = StampTypeEnum.AddGPSImageDirection Then
-                TextBoxTextToPhoto.Text &= sTooToStamp.Stamp
+        For Each sStampType In InstTimeToPhoto.ListOfStampTypes
+            If sStampType.StampTypesEnum = StampTypeEnum.AddGPSImageDirection Then
+                TextBoxTextToPhoto.Text &= sStampType.Stamp
             End If
         Next
     End Sub
 
     Private Sub ToolStripMenuItemAddFileName_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItemAddFileName.Click
-        For Each sTooToStamp In InstTimeToPhoto.ListOfStampTypes
-            If sTooToStamp.StampTypesEnum = StampTypeEnum.AddFileName Then
-                TextBoxTextToPhoto.Text &= sTooToStamp.Stamp
+        For Each sStampType In InstTimeToPhoto.ListOfStampTypes
+            If sStampType.StampTypesEnum = StampTypeEnum.AddFileName Then
+                TextBoxTextToPhoto.Text &= sStampType.Stamp
             End If
         Next
     End Sub
 
     Private Sub ToolStripMenuItemAddFileNameWihoutExt_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItemAddFileNameWihoutExt.Click
-        For Each sTooToStamp In InstTimeToPhoto.ListOfStampTypes
-            If sTooToStamp.StampTypesEnum = StampTypeEnum.AddFileNameWihoutExt Then
-                TextBoxTextToPhoto.Text &= sTooToStamp.Stamp
+        For Each sStampType In InstTimeToPhoto.ListOfStampTypes
+            If sStampType.StampTypesEnum = StampTypeEnum.AddFileNameWihoutExt Then
+                TextBoxTextToPhoto.Text &= sStampType.Stamp
             End If
         Next
     End Sub
 
     Private Sub ToolStripMenuItemAddFullFileName_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItemAddFullFileName.Click
-        For Each sTooToStamp In InstTimeToPhoto.ListOfStampTypes
-            If sTooToStamp.StampTypesEnum = StampTypeEnum.AddFullFileName Then
-                TextBoxTextToPhoto.Text &= sTooToStamp.Stamp
+        For Each sStampType In InstTimeToPhoto.ListOfStampTypes
+            If sStampType.StampTypesEnum = StampTypeEnum.AddFullFileName Then
+                TextBoxTextToPhoto.Text &= sStampType.Stamp
             End If
         Next
     End Sub
