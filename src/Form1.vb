@@ -293,9 +293,9 @@ Public Class Form1
         End If
 
         Try
-            For Each lvItem As String In My.Computer.FileSystem.GetFiles(My.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData & "\" & WorkDirectory, FileIO.SearchOption.SearchTopLevelOnly, "*")
+            For Each sItem As String In My.Computer.FileSystem.GetFiles(My.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData & "\" & WorkDirectory, FileIO.SearchOption.SearchTopLevelOnly, "*")
                 ' An exception on one file ends the loop, so the remaining files stay.
-                FileIO.FileSystem.DeleteFile(lvItem, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.SendToRecycleBin)
+                FileIO.FileSystem.DeleteFile(sItem, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.SendToRecycleBin)
             Next
         Catch ex As Exception
         End Try
