@@ -27,7 +27,6 @@ Public Class Form1
         Me.CurrentDirectory = currentDirectoryValue
         Dim directroy As DirectoryInfo, directroyArray() As DirectoryInfo
         Dim file As FileInfo, fileArray() As FileInfo
-        Dim item As ListViewItem
         Dim dirInfo As DirectoryInfo
 
         Try
@@ -46,7 +45,7 @@ Public Class Form1
 
         'First list only dirs        
         For Each directroy In directroyArray
-            item = ListView1.Items.Add(directroy.Name)
+            ListView1.Items.Add(directroy.Name)
         Next
 
         'Second list only photo files
@@ -57,7 +56,7 @@ Public Class Form1
                 ' Size in megabytes of 1,000,000 bytes, rounded to two places. For example,
                 ' 2,345,678 bytes shows as 2.35.
                 newitem.SubItems.Add(Math.Round(file.Length / 1000000, 2))
-                item = ListView1.Items.Add(newitem)
+                ListView1.Items.Add(newitem)
             End If
         Next
     End Sub
