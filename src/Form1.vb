@@ -191,8 +191,7 @@ Public Class Form1
                 ' An image keeps its stream for its lifetime. This stream holds the file's bytes in
                 ' memory, so no handle stays open on the work file.
                 Dim fs As New System.IO.MemoryStream(My.Computer.FileSystem.ReadAllBytes(sItem))
-                Dim img As Image
-                img = System.Drawing.Image.FromStream(fs)
+                Dim img As Image = System.Drawing.Image.FromStream(fs)
                 ' Thumbnails are 100 by 100. The same size is set on every pass.
                 FileImage.ImageSize = New Size(100, 100)
                 FileImage.Images.Add(img)
@@ -361,9 +360,7 @@ Public Class Form1
                 LastSelectedItemNameInListViewImagePreview = ListViewImagePreview.SelectedItems(0).Text
                 ' The image keeps a stream of the file's bytes in memory, as in ListViewImagePreviewRefresh.
                 Dim fs As New System.IO.MemoryStream(My.Computer.FileSystem.ReadAllBytes(My.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData & "\" & WorkDirectory & "\" & LastSelectedItemNameInListViewImagePreview))
-                Dim img As Image
-                img = System.Drawing.Image.FromStream(fs)
-                PictureBoxMainPreview.Image = img
+                PictureBoxMainPreview.Image = System.Drawing.Image.FromStream(fs)
             Catch ex As Exception
                 ' A file that can't be read leaves the preview empty, not the previous picture.
                 PictureBoxMainPreview.Image = Nothing
