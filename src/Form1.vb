@@ -6,8 +6,7 @@ Public Class Form1
     Public Function IsPhotoFileExtension(ByVal FileName As String) As Boolean
         ' Lowered first, so that a mixed-case name such as ".Jpg" matches too.
         Dim fext As String = Path.GetExtension(FileName).ToLowerInvariant()
-        If fext = ".png" Or fext = ".jpg" Or fext = ".jpeg" Or fext = ".bmp" Or fext = ".gif" Or
-                    fext = ".PNG" Or fext = ".JPG" Or fext = ".JPEG" Or fext = ".BMP" Or fext = ".GIF" Then
+        If fext = ".png" Or fext = ".jpg" Or fext = ".jpeg" Or fext = ".bmp" Or fext = ".gif" Then
             Return True
         Else
             Return False
