@@ -24,14 +24,14 @@ Public Class Form1
         ' This is set before the directory is read. If reading fails, the list holds only the "Go
         ' Up" row, and "Go Up" still works from this path.
         Me.CurrentDirectory = currentDirectoryValue
-        Dim directroy As DirectoryInfo, directroyArray() As DirectoryInfo
+        Dim subDirectory As DirectoryInfo, subDirectoryArray() As DirectoryInfo
         Dim file As FileInfo, fileArray() As FileInfo
         Dim dirInfo As DirectoryInfo
 
         Try
             dirInfo = New DirectoryInfo(Me.CurrentDirectory)
             'Array for all sub-dirs
-            directroyArray = dirInfo.GetDirectories()
+            subDirectoryArray = dirInfo.GetDirectories()
 
             'Array for all files
             fileArray = dirInfo.GetFiles()
@@ -43,8 +43,8 @@ Public Class Form1
         End Try
 
         'First list only dirs        
-        For Each directroy In directroyArray
-            ListView1.Items.Add(directroy.Name)
+        For Each subDirectory In subDirectoryArray
+            ListView1.Items.Add(subDirectory.Name)
         Next
 
         'Second list only photo files
@@ -541,12 +541,12 @@ Public Class Form1
         ' The count is taken before the loop. With no files the loop body never runs, so there is
         ' no division by zero.
         Dim NumberOfPictures As Integer = My.Computer.FileSystem.GetFiles(My.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData & "\" & WorkDirectory, FileIO.SearchOption.SearchTopLevelOnly, "*").Count
-        Dim ProccesedPictures As Integer = 0
+        Dim ProcessedPictures As Integer = 0
         For Each sItem As String In My.Computer.FileSystem.GetFiles(My.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData & "\" & WorkDirectory, FileIO.SearchOption.SearchTopLevelOnly, "*")
-            ProccesedPictures += 1
+            ProcessedPictures += 1
             ' For example, 1 of 3 gives 33.33, which becomes 33 when passed as an Integer
             ' percentage.
-            BackgroundWorkerBulkProcessPictures.ReportProgress((ProccesedPictures / NumberOfPictures) * 100)
+            BackgroundWorkerBulkProcessPictures.ReportProgress((ProcessedPictures / NumberOfPictures) * 100)
             ' The image keeps a stream of the file's bytes in memory, so the file is free when Save
             ' writes back to the same path.
             Dim fs As New System.IO.MemoryStream(My.Computer.FileSystem.ReadAllBytes(sItem))
