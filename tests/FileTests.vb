@@ -1,6 +1,6 @@
 Imports System.IO
 
-Public Class FileJobTests
+Public Class FileTests
     Implements IDisposable
 
     Private Function StartInPictures(Optional ByVal WorkFiles As String() = Nothing) As Form1
